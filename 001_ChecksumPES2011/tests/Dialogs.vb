@@ -6,7 +6,7 @@ Friend Module Dialogs
     ' after ten seconds, every form that opened is closed, so a broken test fails instead of hanging.
     Friend Sub Answer(ByVal action As Action, ByVal ParamArray answers() As Action(Of Form))
         Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-        Dim seen As New List(Of Form)(before)
+        Dim seen As New List(Of Form)()
         Dim answered As Integer = 0
         Dim fault As Exception = Nothing
         Dim watch As Stopwatch = Stopwatch.StartNew()
@@ -15,13 +15,9 @@ Friend Module Dialogs
                 Sub()
                     If fault Is Nothing AndAlso watch.Elapsed.TotalSeconds > 10 Then fault = New TimeoutException("still running after ten seconds, with " & answered & " windows answered")
                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                        If before.Contains(f) Then Continue For
                         If fault IsNot Nothing Then
-                            If before.Contains(f) Then
-                            ElseIf f.Modal Then
-                                f.DialogResult = DialogResult.Cancel
-                            Else
-                                f.Dispose()
-                            End If
+                            If f.Modal Then f.DialogResult = DialogResult.Cancel Else f.Dispose()
                         ElseIf f.Visible AndAlso Not seen.Contains(f) Then
                             seen.Add(f)
                             If answered = answers.Length Then

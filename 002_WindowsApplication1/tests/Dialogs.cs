@@ -19,7 +19,7 @@ namespace WindowsApplication1.Tests
         internal static void Answer(Action action, params Action<Form>[] answers)
         {
             var before = Application.OpenForms.Cast<Form>().ToList();
-            var seen = new List<Form>(before);
+            var seen = new List<Form>();
             var answered = 0;
             Exception fault = null;
             var watch = Stopwatch.StartNew();
@@ -31,10 +31,10 @@ namespace WindowsApplication1.Tests
                         fault = new TimeoutException("still running after ten seconds, with " + answered + " windows answered");
                     foreach (var f in Application.OpenForms.Cast<Form>().ToList())
                     {
+                        if (before.Contains(f)) continue;
                         if (fault != null)
                         {
-                            if (before.Contains(f)) { }
-                            else if (f.Modal) f.DialogResult = DialogResult.Cancel;
+                            if (f.Modal) f.DialogResult = DialogResult.Cancel;
                             else f.Dispose();
                         }
                         else if (f.Visible && !seen.Contains(f))
