@@ -9,12 +9,16 @@ Public Class checksum
         If OpenFileDialog1.ShowDialog = DialogResult.OK Then
             Dim bin() As Byte
             bin = My.Computer.FileSystem.ReadAllBytes(OpenFileDialog1.FileName)
+            ' The checksum is stored at 0x188 to 0x18B, so a shorter file has no place for it.
+            If bin.Length < &H18C Then
+                MessageBox.Show("File is too short !...", "Error...", MessageBoxButtons.OK)
+                Exit Sub
+            End If
             Dim fc As New PesComplete.CRC32
             Dim cs As Integer = 0
             Dim filestr As System.IO.FileStream
             filestr = New System.IO.FileStream("checksum.tmp", IO.FileMode.Create)
-            ' Only the content after the 0x180-byte header is hashed. A shorter file gives a
-            ' negative count, and Write throws.
+            ' Only the content after the 0x180-byte header is hashed.
             filestr.Write(bin, &H180, (bin.Length - &H180))
             filestr.Close()
 

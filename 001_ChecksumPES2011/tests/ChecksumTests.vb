@@ -98,6 +98,20 @@ Public Class ChecksumTests
     End Sub
 
     <Fact>
+    Public Sub Open_FileTooShortForTheChecksum_SaysSo_AndChangesNothing()
+        Dim path As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllBytes(path, New Byte(&H18A) {})
+        OpenWith(
+            Sub(dialog) ChooseFile(dialog, path),
+            Sub(box)
+                Assert.Equal("File is too short !...", MessageText(box))
+                Click(box, "OK")
+            End Sub)
+        Assert.Equal(New Byte(&H18A) {}, IO.File.ReadAllBytes(path))
+        Assert.False(IO.File.Exists("checksum.tmp"))
+    End Sub
+
+    <Fact>
     Public Sub Open_Cancelled_ChangesNothing()
         Dim path As String = SaveFile()
         Dim original() As Byte = IO.File.ReadAllBytes(path)
