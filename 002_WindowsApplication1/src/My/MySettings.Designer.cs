@@ -2,9 +2,7 @@ using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using System;
 using System.Diagnostics;
-using System.Runtime.CompilerServices;
 using System.CodeDom.Compiler;
-using System.Threading;
 
 namespace WindowsApplication1.My
 {
@@ -13,7 +11,7 @@ namespace WindowsApplication1.My
     {
         private static bool addedHandler;
 
-        private static object addedHandlerLockObject = RuntimeHelpers.GetObjectValue(new object());
+        private static object addedHandlerLockObject = new object();
 
         [DebuggerNonUserCode,System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Advanced)]
         private static void AutoSaveSettings(object sender, EventArgs e)
@@ -37,21 +35,13 @@ namespace WindowsApplication1.My
             {
                 if (!addedHandler)
                 {
-                    object lockObject;
-                    lockObject = addedHandlerLockObject;
-                    ObjectFlowControl.CheckForSyncLockOnValueType(lockObject);
-                    Monitor.Enter(lockObject);
-                    try
+                    lock (addedHandlerLockObject)
                     {
                         if (!addedHandler)
                         {
                             MyProject.Application.Shutdown += AutoSaveSettings;
                             addedHandler = true;
                         }
-                    }
-                    finally
-                    {
-                        Monitor.Exit(lockObject);
                     }
                 }
                 return defaultInstance;
