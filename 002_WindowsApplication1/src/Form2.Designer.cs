@@ -116,18 +116,15 @@ namespace WindowsApplication1
             [MethodImpl(MethodImplOptions.Synchronized), System.Diagnostics.DebuggerNonUserCode()]
             set
             {
-                EventHandler value_Click = Button1_Click;
-                Button button_Button1 = _Button1;
-                if (button_Button1 != null)
+                if (_Button1 != null)
                 {
-                    button_Button1.Click -= value_Click;
+                    _Button1.Click -= Button1_Click;
                 }
 
                 _Button1 = value;
-                button_Button1 = _Button1;
-                if (button_Button1 != null)
+                if (_Button1 != null)
                 {
-                    button_Button1.Click += value_Click;
+                    _Button1.Click += Button1_Click;
                 }
             }
         }
@@ -145,18 +142,15 @@ namespace WindowsApplication1
             [MethodImpl(MethodImplOptions.Synchronized), System.Diagnostics.DebuggerNonUserCode()]
             set
             {
-                EventHandler value_Click = Button2_Click;
-                Button button_Button2 = _Button2;
-                if (button_Button2 != null)
+                if (_Button2 != null)
                 {
-                    button_Button2.Click -= value_Click;
+                    _Button2.Click -= Button2_Click;
                 }
 
                 _Button2 = value;
-                button_Button2 = _Button2;
-                if (button_Button2 != null)
+                if (_Button2 != null)
                 {
-                    button_Button2.Click += value_Click;
+                    _Button2.Click += Button2_Click;
                 }
             }
         }
