@@ -11,7 +11,7 @@ namespace WindowsApplication1
         {
             // TextBox1.Text is bound to Setting1, so an empty box means no executable path has
             // been saved yet; OK stays blocked until one is chosen.
-            if (Microsoft.VisualBasic.CompilerServices.Operators.CompareString(TextBox1.Text, "", false) == 0)
+            if (TextBox1.Text == "")
             {
                 Interaction.MsgBox("Choose your Game Exe", Microsoft.VisualBasic.MsgBoxStyle.Critical, "Error");
             }
@@ -39,7 +39,7 @@ namespace WindowsApplication1
         {
             // On load, a saved path skips the prompt and opens Form1 at once; this form is not
             // hidden here.
-            if (Microsoft.VisualBasic.CompilerServices.Operators.CompareString(TextBox1.Text, "", false) == 0)
+            if (TextBox1.Text == "")
             {
             }
             else
